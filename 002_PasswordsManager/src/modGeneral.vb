@@ -208,7 +208,7 @@ Module modGeneral
                 End
             End If
 
-            If sCustomerName <> "Alex Sample" And sProgramName = sRegProgramName And sVersion = sRegVersion Then
+            If sCustomerName <> "Jane Sample" And sProgramName = sRegProgramName And sVersion = sRegVersion Then
                 bRegistered = True
             Else
                 nDaysRemain = CInt(30 - DateDiff(DateInterval.Day, dtFirstRunDate, CDate(DateAndTime.Today)))
