@@ -18,7 +18,7 @@ Partial Public Class frmAbout
         'frmAbout
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
-        Me.ClientSize = New System.Drawing.Size(504, 270)
+        Me.ClientSize = New System.Drawing.Size(504, 296)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Name = "frmAbout"
 

@@ -1,5 +1,6 @@
 ''' <summary>
-''' Inherits About, adding its own icon and a 270-pixel client height.
+''' Inherits About, adding its own icon and a 296-pixel client height, which shows all of
+''' About's controls down to the warning text (y = 288).
 ''' </summary>
 Public Class frmAbout
 
