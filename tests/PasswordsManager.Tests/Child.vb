@@ -1,0 +1,75 @@
+Imports System.Reflection
+Imports System.Runtime.CompilerServices
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Each test body runs in a child process, "mono PasswordsManager.Tests.exe TestName", started from
+''' a fresh copy of the build: Application.StartupPath (data\, categories.txt) is the child's own,
+''' the application-data folder (XDG_CONFIG_HOME) is a new temporary folder, stubs/ is on PATH, and
+''' the program's End stops only the child. Without arguments the child is the program itself, as
+''' a restart starts it: it prints "STARTED" once the main window is up, then quits.
+''' </summary>
+Module Child
+    Public Active As Boolean
+
+    Sub Main(ByVal args() As String)
+        Active = True
+        If args.Length = 0 Then
+            App.Start()
+            Console.WriteLine("STARTED " & App.Form.Text)
+            Environment.Exit(0)
+        End If
+        Dim test As MethodInfo = GetType(Child).Assembly.GetTypes.SelectMany(Function(t) t.GetMethods).First(Function(m) m.Name = args(0))
+        Try
+            test.Invoke(Activator.CreateInstance(test.DeclaringType), Nothing)
+            Console.WriteLine("DONE")
+            Environment.Exit(0)
+        Catch ex As TargetInvocationException
+            Console.WriteLine("FAILED " & ex.InnerException.ToString)
+            Environment.Exit(1)
+        End Try
+    End Sub
+
+    Public ReadOnly Property Config As String
+        Get
+            Return Environment.GetEnvironmentVariable("XDG_CONFIG_HOME")
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' In the test host: runs the calling test in a child and returns its output once it passed
+    ''' (it printed DONE), or, given endsAfter, once the program showed that message and ended
+    ''' there. In the child it returns Nothing, so the test's body goes on.
+    ''' </summary>
+    Function InChild(Optional ByVal endsAfter As String = Nothing, <CallerMemberName> Optional ByVal test As String = "") As String
+        If Active Then Return Nothing
+        Dim dir As String = Path.Combine(Path.GetTempPath, "pm-tests", test)
+        If Directory.Exists(dir) Then Directory.Delete(dir, True)
+        Dim bin As String = Path.GetDirectoryName(New Uri(GetType(Child).Assembly.CodeBase).LocalPath)
+        Directory.CreateDirectory(Path.Combine(dir, "app", "data"))
+        Directory.CreateDirectory(Path.Combine(dir, "config"))
+        For Each f As String In Directory.GetFiles(bin)
+            File.Copy(f, Path.Combine(dir, "app", Path.GetFileName(f)))
+        Next
+        Dim psi As New ProcessStartInfo("mono", Path.Combine(dir, "app", "PasswordsManager.Tests.exe") & " " & test)
+        psi.UseShellExecute = False
+        psi.RedirectStandardOutput = True
+        psi.EnvironmentVariables("XDG_CONFIG_HOME") = Path.Combine(dir, "config")
+        psi.EnvironmentVariables("MONO_IOMAP") = "all"
+        psi.EnvironmentVariables("MONO_REGISTRY_PATH") = Path.Combine(dir, "registry")
+        psi.EnvironmentVariables("PATH") = Path.GetFullPath(Path.Combine(bin, "..", "..", "..", "..", "..", "stubs")) & ":" & Environment.GetEnvironmentVariable("PATH")
+        Dim output As String
+        Using p As Process = Process.Start(psi)
+            Dim reading = p.StandardOutput.ReadToEndAsync()
+            If Not p.WaitForExit(120000) Then p.Kill() : p.WaitForExit()
+            output = reading.Result
+            If endsAfter Is Nothing Then
+                Assert.True(p.ExitCode = 0 AndAlso output.Contains("DONE"), output)
+            Else
+                Assert.True(p.ExitCode = 0 AndAlso output.Contains("MSG " & endsAfter) AndAlso Not output.Contains("DONE"), output)
+            End If
+        End Using
+        Return output
+    End Function
+End Module
