@@ -83,8 +83,8 @@ Module modGeneral
             Catch e As Exception
                 If e.Message = "Invalid length for a Base-64 string." Or _
                    e.Message = "Invalid length for a Base-64 char array." _
-                    Or e.Message.StartsWith("Bad Data") Then
-                    'can't decrypt because the data is invalid
+                    Or e.Message.StartsWith("Bad Data") Or e.Message.StartsWith("Bad PKCS7 padding") Then
+                    'can't decrypt because the data is invalid ("Bad PKCS7 padding" is Mono's "Bad Data")
                 Else
                     MessageBox.Show(e.Message, "ERROR", MessageBoxButtons.OK)
                 End If

@@ -11,9 +11,11 @@ Imports System.Threading
 Module App
     Public Form As Form1
     Public ReadOnly Messages As New List(Of String)
+    Public ReadOnly Dialogs As New List(Of String) ' title of each other dialog that came on top
     Public Reply As DialogResult = DialogResult.Yes
     Private ReadOnly steps As New Queue(Of Action(Of Form))
     Private top As Form
+    Private ui As Thread
 
     ''' <summary>
     ''' Makes the three empty files an installed copy has, as the vendor's installer does.
@@ -28,11 +30,12 @@ Module App
     ''' Returns once the main window is up and painted (or the program ended its start).
     ''' </summary>
     Public Sub Start()
+        If ui IsNot Nothing Then ui.Join() ' a program closed before this start has ended
         Form = Nothing
         top = Nothing
-        Dim ui As New Thread(Sub()
+        ui = New Thread(Sub()
                                  Dim t As New Windows.Forms.Timer With {.Interval = 50}
-                                 AddHandler t.Tick, AddressOf Tick
+                                 AddHandler t.Tick, Sub() Guarded(AddressOf Tick)
                                  t.Start()
                                  Form1.Main()
                              End Sub)
@@ -64,7 +67,81 @@ Module App
         [Do](Sub() control.PerformClick())
     End Sub
 
-    Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs)
+    ''' <summary>
+    ''' A step for a dialog of type T.
+    ''' </summary>
+    Public Function [On](Of T As Form)(ByVal action As Action(Of T)) As Action(Of Form)
+        Return Sub(f) action(DirectCast(f, T))
+    End Function
+
+    ''' <summary>
+    ''' A step that clicks the dialog's button of that name.
+    ''' </summary>
+    Public Function Press(ByVal button As String) As Action(Of Form)
+        Return Sub(f) DirectCast(f.Controls(button), Button).PerformClick()
+    End Function
+
+    ''' <summary>
+    ''' A step that types pwd into frmEnterPassword and clicks OK.
+    ''' </summary>
+    Public Function Password(ByVal pwd As String) As Action(Of Form)
+        Return [On](Of frmEnterPassword)(Sub(f)
+                                             f.txtPassword.Text = pwd
+                                             f.btnOK.PerformClick()
+                                         End Sub)
+    End Function
+
+    ''' <summary>
+    ''' File > Set Master Password, giving the current one where one is set.
+    ''' </summary>
+    Public Sub SetMasterPassword(ByVal pwd As String)
+        Answer([On](Of frmMasterPassword)(Sub(f)
+                                              f.txtCurrentPassword.Text = sMPWD
+                                              f.txtNewPassword.Text = pwd
+                                              f.txtConfirmPassword.Text = pwd
+                                              f.btnOK.PerformClick()
+                                          End Sub))
+        Click(Form.MenuItem12)
+    End Sub
+
+    ''' <summary>
+    ''' File > Options: checks "Required Master Password To Edit", then OK.
+    ''' </summary>
+    Public Sub RequirePasswordToEdit()
+        Answer([On](Of frmOptions)(Sub(f)
+                                       f.chkRequiredPWDToEdit.Checked = True
+                                       f.btnOK.PerformClick()
+                                   End Sub))
+        Click(Form.MenuItem10)
+    End Sub
+
+    ''' <summary>
+    ''' Add Account, filling in the account dialog.
+    ''' </summary>
+    Public Sub AddAccount(ByVal name As String, Optional ByVal url As String = "", Optional ByVal user As String = "", Optional ByVal keys As String = "")
+        Answer([On](Of frmPasswords)(Sub(f)
+                                         f.txtAccountName.Text = name
+                                         f.txtURL.Text = url
+                                         f.txtUserName.Text = user
+                                         f.txtAutoKeys.Text = keys
+                                         f.btnOK.PerformClick()
+                                     End Sub))
+        Click(Form.btnAddAccount)
+    End Sub
+
+    ''' <summary>
+    ''' A failure on the UI thread ends the child with its report.
+    ''' </summary>
+    Private Sub Guarded(ByVal action As Action)
+        Try
+            action()
+        Catch ex As Exception
+            Console.WriteLine("FAILED " & ex.ToString)
+            Environment.Exit(1)
+        End Try
+    End Sub
+
+    Private Sub Tick()
         Dim open As List(Of Form) = Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible).ToList
         If Form Is Nothing AndAlso open.Count = 1 AndAlso TypeOf open(0) Is Form1 Then Form = open(0)
         Dim dlg As Form = open.LastOrDefault(Function(f) f.Modal)
@@ -82,11 +159,12 @@ Module App
         SyncLock steps
             If steps.Count > 0 Then [step] = steps.Dequeue()
         End SyncLock
+        Dialogs.Add(dlg.Text)
         If [step] Is Nothing Then
             Console.WriteLine("CLOSED " & dlg.Text)
             dlg.Close()
         Else
-            dlg.BeginInvoke([step], dlg)
+            dlg.BeginInvoke(New Action(Sub() Guarded(Sub() [step](dlg))))
         End If
     End Sub
 End Module

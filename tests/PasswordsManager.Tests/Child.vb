@@ -17,7 +17,7 @@ Module Child
         Active = True
         If args.Length = 0 Then
             App.Start()
-            Console.WriteLine("STARTED " & App.Form.Text)
+            Console.WriteLine("STARTED " & App.Form.Text & " registered=" & bRegistered)
             Environment.Exit(0)
         End If
         Dim test As MethodInfo = GetType(Child).Assembly.GetTypes.SelectMany(Function(t) t.GetMethods).First(Function(m) m.Name = args(0))
@@ -52,24 +52,40 @@ Module Child
         For Each f As String In Directory.GetFiles(bin)
             File.Copy(f, Path.Combine(dir, "app", Path.GetFileName(f)))
         Next
-        Dim psi As New ProcessStartInfo("mono", Path.Combine(dir, "app", "PasswordsManager.Tests.exe") & " " & test)
+        Dim exitCode As Integer
+        Dim output As String = RunTestsExe(Path.Combine(dir, "app"), test, exitCode, Sub(env)
+                                                                                         env("XDG_CONFIG_HOME") = Path.Combine(dir, "config")
+                                                                                         env("MONO_IOMAP") = "all"
+                                                                                         env("MONO_REGISTRY_PATH") = Path.Combine(dir, "registry")
+                                                                                         env("PATH") = Path.GetFullPath(Path.Combine(bin, "..", "..", "..", "..", "..", "stubs")) & ":" & env("PATH")
+                                                                                     End Sub)
+        If endsAfter Is Nothing Then
+            Assert.True(exitCode = 0 AndAlso output.Contains("DONE"), output)
+        Else
+            Assert.True(exitCode = 0 AndAlso output.Contains("MSG " & endsAfter) AndAlso Not output.Contains("DONE"), output)
+        End If
+        Return output
+    End Function
+
+    ''' <summary>
+    ''' In the child: starts the program again as a new process, as a user would, and returns what
+    ''' it showed ("MSG caption: text"), with "STARTED" once its main window was up.
+    ''' </summary>
+    Function StartAgain() As String
+        Return RunTestsExe(Application.StartupPath, "", 0, Sub(env)
+                                                                 End Sub)
+    End Function
+
+    Private Function RunTestsExe(ByVal dir As String, ByVal args As String, ByRef exitCode As Integer, ByVal setEnvironment As Action(Of Specialized.StringDictionary)) As String
+        Dim psi As New ProcessStartInfo("mono", Path.Combine(dir, "PasswordsManager.Tests.exe") & " " & args)
         psi.UseShellExecute = False
         psi.RedirectStandardOutput = True
-        psi.EnvironmentVariables("XDG_CONFIG_HOME") = Path.Combine(dir, "config")
-        psi.EnvironmentVariables("MONO_IOMAP") = "all"
-        psi.EnvironmentVariables("MONO_REGISTRY_PATH") = Path.Combine(dir, "registry")
-        psi.EnvironmentVariables("PATH") = Path.GetFullPath(Path.Combine(bin, "..", "..", "..", "..", "..", "stubs")) & ":" & Environment.GetEnvironmentVariable("PATH")
-        Dim output As String
+        setEnvironment(psi.EnvironmentVariables)
         Using p As Process = Process.Start(psi)
             Dim reading = p.StandardOutput.ReadToEndAsync()
             If Not p.WaitForExit(120000) Then p.Kill() : p.WaitForExit()
-            output = reading.Result
-            If endsAfter Is Nothing Then
-                Assert.True(p.ExitCode = 0 AndAlso output.Contains("DONE"), output)
-            Else
-                Assert.True(p.ExitCode = 0 AndAlso output.Contains("MSG " & endsAfter) AndAlso Not output.Contains("DONE"), output)
-            End If
+            exitCode = p.ExitCode
+            Return reading.Result
         End Using
-        Return output
     End Function
 End Module

@@ -45,24 +45,29 @@ Public Class StartTests
     <Fact> Public Sub SecondStartCountsDownTheEvaluation()
         If InChild() IsNot Nothing Then Exit Sub
         FirstStartThenExit()
-        Messages.Clear()
-        Start()
-        Assert.Equal({Program & ": 30 days remained."}, Messages)
-        Assert.False(bRegistered)
+        Dim output As String = StartAgain()
+        Assert.Contains("MSG " & Program & ": 30 days remained.", output)
+        Assert.Contains("STARTED " & Program & " 3.0 registered=False", output)
     End Sub
 
     <Fact> Public Sub ExpiredEvaluationEndsTheProgram()
-        If InChild("EXPIRED EVALUATION VERSION!: Evaluation period has expired.  Please register " & Program & " v.3.0.") IsNot Nothing Then Exit Sub
+        If InChild() IsNot Nothing Then Exit Sub
         FirstStartThenExit()
         WriteEvaluationRecord(Date.Today.AddDays(-31), sGetMachineID())
-        Start()
+        Dim output As String = StartAgain()
+        Assert.Contains("MSG EXPIRED EVALUATION VERSION!: Evaluation period has expired.  Please register " & Program & " v.3.0.", output)
+        Assert.Contains("CLOSED Register " & Program, output)
+        Assert.DoesNotContain("STARTED", output)
     End Sub
 
     <Fact> Public Sub RecordFromAnotherMachineStopsAtError2()
-        If InChild("UNAUTHORIZED USAGE! (ERROR #2)") IsNot Nothing Then Exit Sub
+        If InChild() IsNot Nothing Then Exit Sub
         FirstStartThenExit()
         WriteEvaluationRecord(Date.Today, "another machine")
-        Start()
+        Dim output As String = StartAgain()
+        Assert.Contains("MSG UNAUTHORIZED USAGE! (ERROR #2)", output)
+        Assert.Contains("CLOSED Register " & Program, output)
+        Assert.DoesNotContain("STARTED", output)
     End Sub
 
     <Fact> Public Sub EncryptRoundTrips()
@@ -73,21 +78,22 @@ Public Class StartTests
     End Sub
 
     ''' <summary>
-    ''' Undecryptable data gives Nothing; the error is shown (Mono's texts are not the ones Decrypt
-    ''' keeps quiet about), not thrown.
+    ''' Undecryptable data gives Nothing. Data that is not DES output (such as the empty notes
+    ''' file written for an account without notes) is passed over quietly; text that is not Base-64
+    ''' is reported (Mono's text is not among those Decrypt keeps quiet about), not thrown.
     ''' </summary>
     <Fact> Public Sub UndecryptableInputGivesNothing()
         If InChild() IsNot Nothing Then Exit Sub
         Install()
         Start()
         Messages.Clear()
-        For Each bad As String In {"abc", Convert.ToBase64String({1, 2, 3, 4, 5, 6, 7, 8})}
+        For Each bad As String In {vbLf, Convert.ToBase64String({1, 2, 3, 4, 5, 6, 7, 8}), "abc"}
             Dim result As String = "?"
             [Do](Sub() result = Decrypt(bad))
             Assert.Null(result)
         Next
-        Assert.Equal(2, Messages.Count)
-        Assert.All(Messages, Sub(m) Assert.StartsWith("ERROR: ", m))
+        Assert.Equal(1, Messages.Count)
+        Assert.StartsWith("ERROR: ", Messages(0))
     End Sub
 
     <Fact> Public Sub ParseLineSplitsOnEveryDelimiter()
