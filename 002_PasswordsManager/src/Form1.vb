@@ -862,12 +862,13 @@ Public Class Form1
                     reader = Nothing
                 End If
 
-                ' Plays the account's key script from data\<name>.bat, one command per CRLF line.
+                ' Plays the account's key script from data\<name>.bat, one command per line, split
+                ' on Environment.NewLine as the account dialog and StreamWriter write it here.
                 ' "wait N" pauses, "tab" sends Tab, and "enter" sends LF then CR. Any other line
                 ' goes to SendKeys as is, so characters such as + ^ % ~ and braces are read as
                 ' SendKeys codes. A script of one character or less is skipped.
                 If sAutoKeys.Length > 1 Then
-                    end_of_line = sAutoKeys.IndexOf(vbNewLine)
+                    end_of_line = sAutoKeys.IndexOf(Environment.NewLine)
                     Do While end_of_line > 0 Or sAutoKeys <> ""
                         If end_of_line = -1 Then
                             one_line = sAutoKeys
@@ -891,12 +892,12 @@ Public Class Form1
                         If end_of_line = -1 Then
                             sAutoKeys = ""
                         Else
-                            ' Skips the two-character CRLF separator. A final line with no CRLF is
+                            ' Skips the line separator. A final line with no separator is
                             ' handled by the end_of_line = -1 branch, which empties sAutoKeys and
                             ' ends the loop.
-                            sAutoKeys = sAutoKeys.Substring(end_of_line + 2)
+                            sAutoKeys = sAutoKeys.Substring(end_of_line + Environment.NewLine.Length)
                         End If
-                        end_of_line = sAutoKeys.IndexOf(vbNewLine)
+                        end_of_line = sAutoKeys.IndexOf(Environment.NewLine)
                     Loop
                 End If
             ElseIf bQuickEdit Then
