@@ -31,6 +31,15 @@ Module Child
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The stubs folder, which InChild puts first on PATH.
+    ''' </summary>
+    Public ReadOnly Property Stubs As String
+        Get
+            Return Environment.GetEnvironmentVariable("PATH").Split(":"c)(0)
+        End Get
+    End Property
+
     Public ReadOnly Property Config As String
         Get
             Return Environment.GetEnvironmentVariable("XDG_CONFIG_HOME")
