@@ -81,12 +81,15 @@ Public Class Form1
 
     ''' <summary>
     ''' Closing from the title bar only hides the form to the tray. The form really closes only when
-    ''' TRUECLOSED is set, and only then are the window position and config saved.
+    ''' TRUECLOSED is set, and only then are the window position and config saved, and the tray
+    ''' icon taken away: Mono does not dispose the closed main form, and the icon's finalizer
+    ''' failed once the program's display connection was gone.
     ''' </summary>
     Private Sub Form1_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         Me.Visible = False
         nfi.Visible = True
         If TRUECLOSED Then
+            nfi.Visible = False
             hshAppSettings.Item("Settings_WindowsLeft") = Me.Left
             hshAppSettings.Item("Settings_WindowsTop") = Me.Top
             SaveConfig()
