@@ -660,8 +660,9 @@ Public Class Form1
 
     ''' <summary>
     ''' The dialog reads sAccountName, which is set before it opens. On OK the old entry is removed
-    ''' and sAccountName, as the dialog leaves it, is added back. The sorted list then places it,
-    ''' and the file is saved.
+    ''' from both lists, so a renamed account is not saved under its old name too, and
+    ''' sAccountName, as the dialog leaves it, is added back. The sorted list then places it, and
+    ''' the file is saved.
     ''' </summary>
     Private Sub EditAccounts2()
         If lstAccounts.SelectedIndex = -1 Then
@@ -672,6 +673,7 @@ Public Class Form1
         sAccountName = CStr(lstAccounts.Items(lstAccounts.SelectedIndex))
         frm2.ShowDialog()
         If Not bCancelflag Then
+            lstAccounts_ALL.Items.Remove(lstAccounts.Items(lstAccounts.SelectedIndex))
             lstAccounts.Items.Remove(lstAccounts.Items(lstAccounts.SelectedIndex))
             lstAccounts.Items.Add(sAccountName)
             lstAccounts.SelectedItem = sAccountName
