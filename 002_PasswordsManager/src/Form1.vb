@@ -771,7 +771,8 @@ Public Class Form1
 
     ''' <summary>
     ''' bDeleteFlag is set only for the length of this call. It is what makes UpdateAllAccounts
-    ''' remove sDeleteItem rather than add names.
+    ''' remove sDeleteItem rather than add names, so the context menu's Delete Account comes here
+    ''' too.
     ''' </summary>
     Private Sub btnDeleteAccount_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteAccount.Click
         bDeleteFlag = True
@@ -951,7 +952,7 @@ Public Class Form1
             Case "Edit Account"
                 EditAccount()
             Case "Delete Account"
-                DeleteAccount()
+                btnDeleteAccount_Click(sender, e)
         End Select
     End Sub
 
