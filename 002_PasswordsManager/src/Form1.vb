@@ -1155,7 +1155,7 @@ Public Class Form1
                 destDirectory = CStr(hshAppSettings("Main_BackupPath")) & "\data\"
                 myDir = Directory.CreateDirectory(destDirectory)
 
-                lStatus = lCopyFolder(Application.StartupPath & "\Data", CStr(hshAppSettings("Main_BackupPath")) & "\data")
+                lStatus = lCopyFolder(Application.StartupPath & "\data", CStr(hshAppSettings("Main_BackupPath")) & "\data")
 
                 If lStatus > -1 Then
                     MessageBox.Show("Successfully backed up " & lStatus.ToString & " files to """ & FolderBrowserDialog1.SelectedPath() & "\Data", "DATA BACKUP", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -1191,7 +1191,7 @@ Public Class Form1
                 sourcefilename = CStr(hshAppSettings("Main_BackupPath")) & "\" & Path.GetFileName(sCatFile)
                 If File.Exists(sCatFile) Then File.Copy(sourcefilename, sCatFile, True)
 
-                lStatus = lCopyFolder(CStr(hshAppSettings("Main_BackupPath")) & "\data", Application.StartupPath & "\Data")
+                lStatus = lCopyFolder(CStr(hshAppSettings("Main_BackupPath")) & "\data", Application.StartupPath & "\data")
 
                 If lStatus > -1 Then
                     TRUECLOSED = True
@@ -1207,12 +1207,12 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' The deleted path is the same file as sDataFile, since Windows paths ignore case. If the file
+    ''' The deleted path is sDataFile, spelt with the same case, as Linux paths heed it. If the file
     ''' does not exist, nothing happens and no message is shown.
     ''' </summary>
     Private Sub MenuItem32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem32.Click
         If MessageBox.Show("Are you sure you want to restore the default configuration?" & vbNewLine & "All your custom settings will be lost!", "WARNING", MessageBoxButtons.YesNo, MessageBoxIcon.Error) = DialogResult.Yes Then
-            Dim str As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.ApplicationData) & "\passwordsmanager.dat"
+            Dim str As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.ApplicationData) & "\PasswordsManager.dat"
             If File.Exists(str) Then
                 Try
                     File.Delete(str)
