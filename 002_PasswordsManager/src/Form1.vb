@@ -96,10 +96,11 @@ Public Class Form1
             e.Cancel = False
 
             ' Starts a second copy of this executable before this one exits, so it loads the files
-            ' mnuRestore_Click just copied in. SaveConfig above has already run by then.
+            ' mnuRestore_Click just copied in. SaveConfig above has already run by then. Path.Combine
+            ' keeps the path whole on Mono, where a backslash left the copy without its folder.
             If bRestart Then
                 Dim sFileName As String = Process.GetCurrentProcess.MainModule.ModuleName
-                Dim sModuleFileName As String = Application.StartupPath & "\" & sFileName
+                Dim sModuleFileName As String = Path.Combine(Application.StartupPath, sFileName)
                 Dim proc As Process = Process.Start(sModuleFileName)
             End If
         Else
