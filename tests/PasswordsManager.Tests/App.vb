@@ -13,6 +13,7 @@ Module App
     Public ReadOnly Messages As New List(Of String)
     Public ReadOnly Dialogs As New List(Of String) ' title of each other dialog that came on top
     Public Reply As DialogResult = DialogResult.Yes
+    Public OnMessage As Action(Of String) ' runs as a message box shows, before it is answered
     Private ReadOnly steps As New Queue(Of Action(Of Form))
     Private top As Form
     Private ui As Thread
@@ -42,7 +43,7 @@ Module App
         ui.SetApartmentState(ApartmentState.STA)
         ui.IsBackground = True
         ui.Start()
-        Do While Form Is Nothing And ui.IsAlive
+        Do While (Form Is Nothing OrElse Not Form.InvokeRequired) And ui.IsAlive ' made on the UI thread
             Thread.Sleep(50)
         Loop
         [Do](Sub() Form.Refresh())
@@ -118,12 +119,17 @@ Module App
     ''' <summary>
     ''' Add Account, filling in the account dialog.
     ''' </summary>
-    Public Sub AddAccount(ByVal name As String, Optional ByVal url As String = "", Optional ByVal user As String = "", Optional ByVal keys As String = "")
+    Public Sub AddAccount(ByVal name As String, Optional ByVal url As String = "", Optional ByVal user As String = "", Optional ByVal keys As String = "", Optional ByVal category As String = "")
         Answer([On](Of frmPasswords)(Sub(f)
                                          f.txtAccountName.Text = name
                                          f.txtURL.Text = url
                                          f.txtUserName.Text = user
                                          f.txtAutoKeys.Text = keys
+                                         If category <> "" Then
+                                             f.cboCategory.Text = category
+                                             If Not f.cboCategory.Items.Contains(category) Then f.btnAdd.PerformClick()
+                                             f.cboCategory.SelectedItem = category
+                                         End If
                                          f.btnOK.PerformClick()
                                      End Sub))
         Click(Form.btnAddAccount)
@@ -136,14 +142,13 @@ Module App
         Try
             action()
         Catch ex As Exception
-            Console.WriteLine("FAILED " & ex.ToString)
-            Environment.Exit(1)
+            Quit("FAILED " & ex.ToString)
         End Try
     End Sub
 
     Private Sub Tick()
         Dim open As List(Of Form) = Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible).ToList
-        If Form Is Nothing AndAlso open.Count = 1 AndAlso TypeOf open(0) Is Form1 Then Form = open(0)
+        If Form Is Nothing AndAlso open.Count = 1 AndAlso TypeOf open(0) Is Form1 AndAlso open(0).Created Then Form = open(0)
         Dim dlg As Form = open.LastOrDefault(Function(f) f.Modal)
         If dlg Is top Then Exit Sub
         top = dlg
@@ -152,6 +157,7 @@ Module App
             Dim m As String = dlg.Text & ": " & dlg.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dlg)
             Messages.Add(m)
             Console.WriteLine("MSG " & m)
+            If OnMessage IsNot Nothing Then OnMessage(m)
             dlg.DialogResult = Reply
             Exit Sub
         End If

@@ -15,20 +15,29 @@ Module Child
 
     Sub Main(ByVal args() As String)
         Active = True
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() Quit("ENDED") ' the program's End
         If args.Length = 0 Then
             App.Start()
-            Console.WriteLine("STARTED " & App.Form.Text & " registered=" & bRegistered)
-            Environment.Exit(0)
+            Quit("STARTED " & App.Form.Text & " registered=" & bRegistered)
         End If
         Dim test As MethodInfo = GetType(Child).Assembly.GetTypes.SelectMany(Function(t) t.GetMethods).First(Function(m) m.Name = args(0))
         Try
             test.Invoke(Activator.CreateInstance(test.DeclaringType), Nothing)
-            Console.WriteLine("DONE")
-            Environment.Exit(0)
+            Quit("DONE")
         Catch ex As TargetInvocationException
-            Console.WriteLine("FAILED " & ex.InnerException.ToString)
-            Environment.Exit(1)
+            Quit("FAILED " & ex.InnerException.ToString)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Prints the child's last word and stops it at once: a normal exit runs the tray icon's
+    ''' finalizer after Mono has closed the display (as the program's own End does), which fails
+    ''' or hangs.
+    ''' </summary>
+    Sub Quit(ByVal lastWord As String)
+        Console.WriteLine(lastWord)
+        Console.Out.Flush()
+        Process.GetCurrentProcess.Kill()
     End Sub
 
     ''' <summary>
@@ -49,7 +58,7 @@ Module Child
     ''' <summary>
     ''' In the test host: runs the calling test in a child and returns its output once it passed
     ''' (it printed DONE), or, given endsAfter, once the program showed that message and ended
-    ''' there. In the child it returns Nothing, so the test's body goes on.
+    ''' there (End printed ENDED). In the child it returns Nothing, so the test's body goes on.
     ''' </summary>
     Function InChild(Optional ByVal endsAfter As String = Nothing, <CallerMemberName> Optional ByVal test As String = "") As String
         If Active Then Return Nothing
@@ -61,17 +70,17 @@ Module Child
         For Each f As String In Directory.GetFiles(bin)
             File.Copy(f, Path.Combine(dir, "app", Path.GetFileName(f)))
         Next
-        Dim exitCode As Integer
-        Dim output As String = RunTestsExe(Path.Combine(dir, "app"), test, exitCode, Sub(env)
+        Dim output As String = RunTestsExe(Path.Combine(dir, "app"), test, Sub(env)
                                                                                          env("XDG_CONFIG_HOME") = Path.Combine(dir, "config")
                                                                                          env("MONO_IOMAP") = "all"
                                                                                          env("MONO_REGISTRY_PATH") = Path.Combine(dir, "registry")
                                                                                          env("PATH") = Path.GetFullPath(Path.Combine(bin, "..", "..", "..", "..", "..", "stubs")) & ":" & env("PATH")
                                                                                      End Sub)
+        Assert.DoesNotContain("FAILED", output)
         If endsAfter Is Nothing Then
-            Assert.True(exitCode = 0 AndAlso output.Contains("DONE"), output)
+            Assert.True(output.Contains("DONE"), output)
         Else
-            Assert.True(exitCode = 0 AndAlso output.Contains("MSG " & endsAfter) AndAlso Not output.Contains("DONE"), output)
+            Assert.True(output.Contains("MSG " & endsAfter) AndAlso output.Contains("ENDED") AndAlso Not output.Contains("DONE"), output)
         End If
         Return output
     End Function
@@ -81,19 +90,18 @@ Module Child
     ''' it showed ("MSG caption: text"), with "STARTED" once its main window was up.
     ''' </summary>
     Function StartAgain() As String
-        Return RunTestsExe(Application.StartupPath, "", 0, Sub(env)
-                                                                 End Sub)
+        Return RunTestsExe(Application.StartupPath, "", Sub(env)
+                                                              End Sub)
     End Function
 
-    Private Function RunTestsExe(ByVal dir As String, ByVal args As String, ByRef exitCode As Integer, ByVal setEnvironment As Action(Of Specialized.StringDictionary)) As String
+    Private Function RunTestsExe(ByVal dir As String, ByVal args As String, ByVal setEnvironment As Action(Of Specialized.StringDictionary)) As String
         Dim psi As New ProcessStartInfo("mono", Path.Combine(dir, "PasswordsManager.Tests.exe") & " " & args)
         psi.UseShellExecute = False
         psi.RedirectStandardOutput = True
         setEnvironment(psi.EnvironmentVariables)
         Using p As Process = Process.Start(psi)
             Dim reading = p.StandardOutput.ReadToEndAsync()
-            If Not p.WaitForExit(120000) Then p.Kill() : p.WaitForExit()
-            exitCode = p.ExitCode
+            If Not p.WaitForExit(120000) Then p.Kill()
             Return reading.Result
         End Using
     End Function
