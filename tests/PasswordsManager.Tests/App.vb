@@ -3,7 +3,7 @@ Imports System.Threading
 
 ''' <summary>
 ''' In the child: starts the program as Form1.Main does, on its own STA thread, and answers every
-''' dialog it opens. A message box is answered with Reply; its caption and text go to Messages and
+''' dialog it opens. A message box is answered Yes (or OK); its caption and text go to Messages and
 ''' to the output ("MSG caption: text"). Any other dialog gets the next step given to Answer, and
 ''' is closed when none is left. A dialog that comes back on top (after a message box) gets the
 ''' next step again.
@@ -12,11 +12,9 @@ Module App
     Public Form As Form1
     Public ReadOnly Messages As New List(Of String)
     Public ReadOnly Dialogs As New List(Of String) ' title of each other dialog that came on top
-    Public Reply As DialogResult = DialogResult.Yes
     Public OnMessage As Action(Of String) ' runs as a message box shows, before it is answered
     Private ReadOnly steps As New Queue(Of Action(Of Form))
     Private top As Form
-    Private ui As Thread
 
     ''' <summary>
     ''' Makes the three empty files an installed copy has, as the vendor's installer does.
@@ -31,10 +29,7 @@ Module App
     ''' Returns once the main window is up and painted (or the program ended its start).
     ''' </summary>
     Public Sub Start()
-        If ui IsNot Nothing Then ui.Join() ' a program closed before this start has ended
-        Form = Nothing
-        top = Nothing
-        ui = New Thread(Sub()
+        Dim ui As New Thread(Sub()
                                  Dim t As New Windows.Forms.Timer With {.Interval = 50}
                                  AddHandler t.Tick, Sub() Guarded(AddressOf Tick)
                                  t.Start()
@@ -158,7 +153,7 @@ Module App
             Messages.Add(m)
             Console.WriteLine("MSG " & m)
             If OnMessage IsNot Nothing Then OnMessage(m)
-            dlg.DialogResult = Reply
+            dlg.DialogResult = DialogResult.Yes
             Exit Sub
         End If
         Dim [step] As Action(Of Form) = Nothing
