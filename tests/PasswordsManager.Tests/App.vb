@@ -25,6 +25,17 @@ Module App
         Next
     End Sub
 
+    Public Function DataFile() As String
+        Return Path.Combine(Config, "PasswordsManager.dat")
+    End Function
+
+    ''' <summary>
+    ''' The data file's lines, decrypted: the master password, then one line per account.
+    ''' </summary>
+    Public Function DataLines() As String()
+        Return File.ReadAllLines(DataFile).Select(Function(l) Decrypt(l)).ToArray
+    End Function
+
     ''' <summary>
     ''' Returns once the main window is up and painted (or the program ended its start).
     ''' </summary>

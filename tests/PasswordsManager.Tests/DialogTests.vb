@@ -6,10 +6,6 @@
 Public Class DialogTests
     Private Const AccountDialog As String = "Account & AddressBook Info"
 
-    Private Shared Function FirstDataLine() As String
-        Return File.ReadAllLines(Path.Combine(Config, "PasswordsManager.dat"))(0)
-    End Function
-
     ''' <summary>
     ''' Started, with master password "right", one account and "Required Master Password To Edit".
     ''' </summary>
@@ -29,7 +25,7 @@ Public Class DialogTests
         Install()
         Start()
         SetMasterPassword("s3cret")
-        Assert.Equal("s3cret", Decrypt(FirstDataLine))
+        Assert.Equal("s3cret", DataLines()(0))
     End Sub
 
     <Fact> Public Sub MasterPasswordRefusesWrongCurrentOrMismatch()
@@ -53,7 +49,7 @@ Public Class DialogTests
         Click(Form.MenuItem17)
         Assert.Equal({"ERROR: The current master password is wrong!", "ERROR: The new password and its confirmation do not match!"}, Messages)
         Assert.Equal("first", sMPWD)
-        Assert.Equal("first", Decrypt(FirstDataLine))
+        Assert.Equal("first", DataLines()(0))
     End Sub
 
     <Fact> Public Sub EditOpensOnlyAfterTheRightPassword()

@@ -34,6 +34,21 @@ Public Class HandOffTests
         Threading.Thread.Sleep(1000)
     End Sub
 
+    ''' <summary>
+    ''' Adds the account, chooses it with a click in Quick Select mode (which hides the window),
+    ''' brings the window back from the tray menu and clicks Access Account.
+    ''' </summary>
+    Private Shared Sub AccessTheOnlyAccount(ByVal name As String, ByVal url As String)
+        Install()
+        Start()
+        AddAccount(name, url)
+        Click(Form.radQuickSelect)
+        ClickAccount(0)
+        Click(Form.MenuItem26)
+        Messages.Clear()
+        Click(Form.btnAccessAccount)
+    End Sub
+
     <Fact> Public Sub HotkeyTypesTheChosenAccountsUserName()
         If InChild() IsNot Nothing Then Exit Sub
         Install()
@@ -55,25 +70,12 @@ Public Class HandOffTests
             Assert.Contains("IEXPLORE.EXE www.bank.example" & vbLf, output)
             Exit Sub
         End If
-        Install()
-        Start()
-        AddAccount("Bank", "www.bank.example")
-        Click(Form.radQuickSelect)
-        ClickAccount(0)
-        Click(Form.MenuItem26)
-        Click(Form.btnAccessAccount)
+        AccessTheOnlyAccount("Bank", "www.bank.example")
     End Sub
 
     <Fact> Public Sub AccountWithoutAddressIsRefused()
         If InChild() IsNot Nothing Then Exit Sub
-        Install()
-        Start()
-        AddAccount("Notes only")
-        Click(Form.radQuickSelect)
-        ClickAccount(0)
-        Click(Form.MenuItem26)
-        Messages.Clear()
-        Click(Form.btnAccessAccount)
+        AccessTheOnlyAccount("Notes only", "")
         Assert.Equal({"ERROR LAUNCHING WEB BROWSER: Account without URL or no account selected!"}, Messages)
     End Sub
 

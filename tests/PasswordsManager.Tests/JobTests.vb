@@ -5,17 +5,6 @@
 Public Class JobTests
     Private Const Program As String = "Passwords + Address Book Manager"
 
-    Private Shared Function DataFile() As String
-        Return Path.Combine(Config, "PasswordsManager.dat")
-    End Function
-
-    ''' <summary>
-    ''' The data file's lines, decrypted: the master password, then one line per account.
-    ''' </summary>
-    Private Shared Function DataLines() As String()
-        Return File.ReadAllLines(DataFile).Select(Function(l) Decrypt(l)).ToArray
-    End Function
-
     Private Shared Function SavedNames() As String()
         Return DataLines.Skip(1).Select(Function(l) l.Split("~"c)(0)).ToArray
     End Function
