@@ -1208,18 +1208,22 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' The deleted path is sDataFile, spelt with the same case, as Linux paths heed it. If the file
+    ''' The deleted path is sConfigFile, the settings; the accounts in sDataFile stay. If the file
     ''' does not exist, nothing happens and no message is shown.
     ''' </summary>
     Private Sub MenuItem32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem32.Click
         If MessageBox.Show("Are you sure you want to restore the default configuration?" & vbNewLine & "All your custom settings will be lost!", "WARNING", MessageBoxButtons.YesNo, MessageBoxIcon.Error) = DialogResult.Yes Then
-            Dim str As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.ApplicationData) & "\PasswordsManager.dat"
+            Dim str As String = sConfigFile
             If File.Exists(str) Then
                 Try
                     File.Delete(str)
-                    ' End stops the process at once, so Form1_Closing and its SaveConfig never run
-                    ' and the cleared settings are not written back.
+                    ' The defaults are written in its place at once, with FirstRun "No", so the next
+                    ' start finds the file it needs and keeps the evaluation record. End stops the
+                    ' process then, so Form1_Closing and its SaveConfig never run; the tray icon
+                    ' is taken away first, as there.
                     hshAppSettings.Clear()
+                    InitializeAllSettings()
+                    nfi.Visible = False
                     MessageBox.Show("Default Configuration Is Restored." & vbNewLine & "Please restart " & sProgramName, "DEFAULT CONFIGURATION", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     End
                 Catch ex As Exception

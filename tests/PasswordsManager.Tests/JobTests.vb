@@ -197,20 +197,29 @@ Public Class JobTests
     End Sub
 
     ''' <summary>
-    ''' As written it deletes the data file, clears the settings in memory and ends the program
-    ''' before they are saved.
+    ''' It writes the default settings in place of the saved ones, keeps the accounts and ends the
+    ''' program; the next start goes on with the same evaluation.
     ''' </summary>
-    <Fact> Public Sub RestoreDefaultSettingsDeletesTheDataFileAndEnds()
+    <Fact> Public Sub RestoreDefaultSettingsKeepsTheAccountsAndEnds()
         Dim output As String = InChild("DEFAULT CONFIGURATION: Default Configuration Is Restored.")
         If output IsNot Nothing Then
-            Assert.Contains("SETTINGS 0" & vbLf, output)
-            Assert.False(File.Exists(Path.Combine(Path.GetTempPath, "pm-tests", NameOf(RestoreDefaultSettingsDeletesTheDataFileAndEnds), "config", "PasswordsManager.dat")))
+            Assert.Contains("RESTORED False A" & vbLf, output)
+            Assert.Contains("MSG " & Program & ": 30 days remained.", output)
+            Assert.Contains("STARTED " & Program, output)
             Exit Sub
         End If
         Install()
         Start()
         AddAccount("A")
-        OnMessage = Sub(m) Console.WriteLine("SETTINGS " & hshAppSettings.Count)
+        Click(Form.radQuickEdit)
+        Answer(Press("btnOK"))
+        Click(Form.MenuItem10) ' Options, OK: the settings are saved with Quick Edit
+        OnMessage = Sub(m)
+                        If Not m.StartsWith("DEFAULT CONFIGURATION") Then Exit Sub
+                        LoadConfig()
+                        Console.WriteLine("RESTORED " & CStr(hshAppSettings("Settings_QuickEdit")) & " " & SavedNames()(0))
+                        Console.WriteLine(StartAgain())
+                    End Sub
         Click(Form.MenuItem32)
     End Sub
 
