@@ -355,6 +355,9 @@ Public Class Form1
         Do While reader.Peek() <> -1
             str = Decrypt(reader.ReadLine())
             categories = ParseLine(str, "~")
+            For i As Integer = 0 To categories.Length - 1
+                categories(i) = categories(i).Replace(Chr(1), "~") ' as sField saved a "~" in a value
+            Next
             hshAccountURL(categories(0)) = categories(1)
             hshAccountUserName(categories(0)) = categories(2)
             hshAccountPasword(categories(0)) = categories(3)
@@ -700,10 +703,9 @@ Public Class Form1
         Try
             Dim i As Integer
             For i = 0 To lstAccounts_ALL.Items.Count - 1
-                ' The field order here must match the indexes read in GetAccountsInfo. A value
-                ' that itself holds "~" would split into extra fields on the next load and shift
-                ' every field after it.
-                sLine = lstAccounts_ALL.Items(i) & "~" & hshAccountURL(lstAccounts_ALL.Items(i)) & "~" & hshAccountUserName(lstAccounts_ALL.Items(i)) & "~" & hshAccountPasword(lstAccounts_ALL.Items(i)) & "~" & hshAccountSpecial(lstAccounts_ALL.Items(i)) & "~" & hshAccountAutoKeys(lstAccounts_ALL.Items(i)) & "~" & hshAccountAddr1(lstAccounts_ALL.Items(i)) & "~" & hshAccountAddr2(lstAccounts_ALL.Items(i)) & "~" & hshAccountCity(lstAccounts_ALL.Items(i)) & "~" & hshAccountState(lstAccounts_ALL.Items(i)) & "~" & hshAccountZipCode(lstAccounts_ALL.Items(i)) & "~" & hshAccountWorkPhone(lstAccounts_ALL.Items(i)) & "~" & hshAccountHomePhone(lstAccounts_ALL.Items(i)) & "~" & hshAccountCellPhone(lstAccounts_ALL.Items(i)) & "~" & hshAccountTypeIndex(lstAccounts_ALL.Items(i))
+                ' The field order here must match the indexes read in GetAccountsInfo. sField
+                ' keeps a "~" inside a value from splitting the line on the next load.
+                sLine = sField(lstAccounts_ALL.Items(i)) & "~" & sField(hshAccountURL(lstAccounts_ALL.Items(i))) & "~" & sField(hshAccountUserName(lstAccounts_ALL.Items(i))) & "~" & sField(hshAccountPasword(lstAccounts_ALL.Items(i))) & "~" & sField(hshAccountSpecial(lstAccounts_ALL.Items(i))) & "~" & sField(hshAccountAutoKeys(lstAccounts_ALL.Items(i))) & "~" & sField(hshAccountAddr1(lstAccounts_ALL.Items(i))) & "~" & sField(hshAccountAddr2(lstAccounts_ALL.Items(i))) & "~" & sField(hshAccountCity(lstAccounts_ALL.Items(i))) & "~" & sField(hshAccountState(lstAccounts_ALL.Items(i))) & "~" & sField(hshAccountZipCode(lstAccounts_ALL.Items(i))) & "~" & sField(hshAccountWorkPhone(lstAccounts_ALL.Items(i))) & "~" & sField(hshAccountHomePhone(lstAccounts_ALL.Items(i))) & "~" & sField(hshAccountCellPhone(lstAccounts_ALL.Items(i))) & "~" & sField(hshAccountTypeIndex(lstAccounts_ALL.Items(i)))
                 writer.WriteLine(Encrypt(sLine))
             Next
         Catch ex As Exception
@@ -714,6 +716,15 @@ Public Class Form1
         End Try
         LoadCategories()
     End Sub
+
+    ''' <summary>
+    ''' A value as SaveAccountsInfo writes it between the "~" separators: a "~" in it is written
+    ''' as Chr(1), which GetAccountsInfo turns back.
+    ''' </summary>
+    Private Function sField(ByVal value As Object) As String
+        Return Convert.ToString(value).Replace("~", Chr(1))
+    End Function
+
     Private Sub MenuItem12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem12.Click
         SetMasterPassword()
     End Sub

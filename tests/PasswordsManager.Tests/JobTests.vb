@@ -277,6 +277,9 @@ Public Class JobTests
         Click(Form.MenuItem14)
     End Sub
 
+    ''' <summary>
+    ''' Also a value that holds the separator "~".
+    ''' </summary>
     <Fact> Public Sub AccountsLoadAndSaveWithTheirFieldsInOrder()
         If InChild() IsNot Nothing Then Exit Sub
         Install()
@@ -287,6 +290,9 @@ Public Class JobTests
         Assert.Equal({"f1", "f2", "f3", "f4", "f5", "f13"}, {hshAccountURL("f0"), hshAccountUserName("f0"), hshAccountPasword("f0"), hshAccountSpecial("f0"), hshAccountAutoKeys("f0"), hshAccountCellPhone("f0")})
         SetMasterPassword("pw2")
         Assert.Equal({"pw2", line}, DataLines)
+        AddAccount("Tilde", user:="a~b")
+        [Do](Sub() Form.chkShowAllCategories.Checked = False) ' reloads the accounts from the file
+        Assert.Equal({"a~b", ""}, {hshAccountUserName("Tilde"), hshAccountPasword("Tilde")})
     End Sub
 
     ''' <summary>
