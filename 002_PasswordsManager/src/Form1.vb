@@ -46,33 +46,41 @@ Public Class Form1
     ''' </summary>
     Private Sub WatchUserNamePressed(ByVal sender As Object, ByVal e As System.EventArgs)
         If bSendEnter Then
-            SendKeys.SendWait(hshAccountUserName.Item(sAccountName))
+            SendKeys.SendWait(sLiteralKeys(hshAccountUserName.Item(sAccountName)))
             SendKeys.SendWait(vbLf)
         Else
-            SendKeys.SendWait(hshAccountUserName.Item(sAccountName))
+            SendKeys.SendWait(sLiteralKeys(hshAccountUserName.Item(sAccountName)))
         End If
         If bSendTab Then SendKeys.SendWait(vbTab)
     End Sub
 
     Private Sub WatchPasswordPressed(ByVal sender As Object, ByVal e As System.EventArgs)
         If bSendEnter Then
-            SendKeys.SendWait(hshAccountPasword.Item(sAccountName))
+            SendKeys.SendWait(sLiteralKeys(hshAccountPasword.Item(sAccountName)))
             SendKeys.SendWait(vbLf)
         Else
-            SendKeys.SendWait(hshAccountPasword.Item(sAccountName))
+            SendKeys.SendWait(sLiteralKeys(hshAccountPasword.Item(sAccountName)))
         End If
         If bSendTab Then SendKeys.SendWait(vbTab)
     End Sub
 
     Private Sub WatchExtraPressed(ByVal sender As Object, ByVal e As System.EventArgs)
         If bSendEnter Then
-            SendKeys.SendWait(hshAccountSpecial.Item(sAccountName))
+            SendKeys.SendWait(sLiteralKeys(hshAccountSpecial.Item(sAccountName)))
             SendKeys.SendWait(vbLf)
         Else
-            SendKeys.SendWait(hshAccountSpecial.Item(sAccountName))
+            SendKeys.SendWait(sLiteralKeys(hshAccountSpecial.Item(sAccountName)))
         End If
         If bSendTab Then SendKeys.SendWait(vbTab)
     End Sub
+
+    ''' <summary>
+    ''' The text with each character that SendKeys reads as a code (+ ^ % ~ ( ) { }) put in braces,
+    ''' so a stored value is typed as it stands.
+    ''' </summary>
+    Private Function sLiteralKeys(ByVal sText As String) As String
+        Return System.Text.RegularExpressions.Regex.Replace(sText, "[+^%~(){}]", "{$0}")
+    End Function
 
     Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
         TRUECLOSED = True
