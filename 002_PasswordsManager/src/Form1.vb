@@ -199,19 +199,21 @@ Public Class Form1
     ''' <summary>
     ''' Each line of categories.txt is one category, and its position is the index stored in account
     ''' field 14. Clearing and reselecting raise SelectedIndexChanged. Once bClick is False, that
-    ''' handler stores the new index and reloads the account list.
+    ''' handler stores the new index and reloads the account list. The chosen category is read
+    ''' before the Clear and selected again, clamped to the list, so a save keeps the filter.
     ''' </summary>
     Private Sub LoadCategories()
         ' Populate combobox with categories
         If File.Exists(sCatFile) Then
             Dim reader As StreamReader
+            Dim nCategory As Integer = CInt(hshAppSettings("Settings_CategoryIndex"))
             reader = File.OpenText(sCatFile)
             cboCategory.Items.Clear()
             Do While reader.Peek >= 0
                 cboCategory.Items.Add(reader.ReadLine)
             Loop
             If cboCategory.Items.Count > 0 Then
-                cboCategory.SelectedIndex = 0
+                cboCategory.SelectedIndex = Math.Max(0, Math.Min(nCategory, cboCategory.Items.Count - 1))
             End If
             reader.Close()
             reader = Nothing

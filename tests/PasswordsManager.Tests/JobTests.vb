@@ -105,6 +105,28 @@ Public Class JobTests
         Assert.Equal({"A", "B"}, Listed)
     End Sub
 
+    ''' <summary>
+    ''' A save keeps the chosen category, also a delete while the first category has no accounts.
+    ''' </summary>
+    <Fact> Public Sub SavingKeepsTheCategoryFilter()
+        If InChild() IsNot Nothing Then Exit Sub
+        Install()
+        Start()
+        AddAccount("A", category:="Work")
+        AddAccount("B", category:="Home")
+        AddAccount("C", category:="Home")
+        [Do](Sub() Form.lstAccounts.SelectedItem = "A")
+        Click(Form.btnDeleteAccount) ' Work has no accounts now
+        [Do](Sub()
+                 Form.chkShowAllCategories.Checked = False
+                 Form.cboCategory.SelectedIndex = 1
+                 Form.lstAccounts.SelectedItem = "B"
+             End Sub)
+        Click(Form.btnDeleteAccount)
+        Assert.Equal(1, Form.cboCategory.SelectedIndex)
+        Assert.Equal({"C"}, Listed)
+    End Sub
+
     <Fact> Public Sub OptionsApplyFontAndColoursToTheListAndSaveThem()
         If InChild() IsNot Nothing Then Exit Sub
         Install()
