@@ -122,7 +122,7 @@ Public Class frmPasswords
             ' A missing index, or one past the end of the list (for example after categories were
             ' deleted), leaves no category selected.
             If Not txtAccountName.Text = "" Then
-                If hshAccountTypeIndex(txtAccountName.Text) = Nothing Then
+                If CStr(hshAccountTypeIndex(txtAccountName.Text)) = "" Then
                     cboCategory.SelectedIndex = -1
                 ElseIf hshAccountTypeIndex(txtAccountName.Text) >= cboCategory.Items.Count Then
                     cboCategory.SelectedIndex = -1
