@@ -15,7 +15,7 @@ Public Class frmOptions
 
     ''' <summary>
     ''' Settings are written only when bCancelflag is False. The option flags were already set by
-    ''' the checkbox handlers.
+    ''' the checkbox handlers, so otherwise they are set back to the saved values.
     ''' </summary>
     Private Sub frmOptions_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         If Not bCancelflag Then
@@ -34,6 +34,11 @@ Public Class frmOptions
             ' text, e.g. opaque red is "-65536".
             hshAppSettings("Options_ForeColor") = Convert.ToString(Me.lblForeColor.BackColor.ToArgb)
             SaveConfig()
+        Else
+            bRequiredPWDToEdit = Convert.ToBoolean(hshAppSettings("Options_RequirePasswordToEdit"))
+            bRequiredPWDToSend = Convert.ToBoolean(hshAppSettings("Options_RequirePasswordToSend"))
+            bSendEnter = Convert.ToBoolean(hshAppSettings("Options_SendEnter"))
+            bSendTab = Convert.ToBoolean(hshAppSettings("Options_SendTab"))
         End If
     End Sub
 

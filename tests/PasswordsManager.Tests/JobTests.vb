@@ -156,6 +156,12 @@ Public Class JobTests
         LoadConfig()
         Assert.Equal(Color.Green.ToArgb.ToString, hshAppSettings("Options_BackColor"))
         Assert.Equal({FontFamily.GenericSerif.Name, "14", "False", "True"}, {hshAppSettings("Options_FontName"), CStr(hshAppSettings("Options_FontSize")), CStr(hshAppSettings("Options_FontBold")), CStr(hshAppSettings("Options_FontItalic"))})
+        Answer([On](Of frmOptions)(Sub(f)
+                                       f.chkSendEnter.Checked = True
+                                       f.btnCancel.PerformClick()
+                                   End Sub))
+        Click(Form.MenuItem10)
+        Assert.False(bSendEnter) ' Cancel leaves the saved option in force
     End Sub
 
     <Fact> Public Sub ClosingHidesToTheTrayAndMainMenuShowsTheWindow()
