@@ -143,7 +143,21 @@ ShowDlg:
         bRequiredPWDToEdit = chkRequiredPWDToEdit.Checked
     End Sub
 
+    ''' <summary>
+    ''' As for the edit option: only unchecking asks for the master password.
+    ''' </summary>
     Private Sub chkRequiredPWDToSend_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkRequiredPWDToSend.CheckedChanged
+        If Not chkRequiredPWDToSend.Checked Then
+            Dim fEnterPassword As New frmEnterPassword
+            fEnterPassword.ShowDialog()
+            fEnterPassword.Dispose()
+            If sEnteredPWD <> sMPWD Then
+                bRequiredPWDToSend = True
+                chkRequiredPWDToSend.Checked = True
+                MessageBox.Show("You're not authorized to uncheck this option!", "UNAUTHORIZED OPERATION")
+                Exit Sub
+            End If
+        End If
         bRequiredPWDToSend = chkRequiredPWDToSend.Checked
     End Sub
 

@@ -78,20 +78,31 @@ Public Class DialogTests
         Assert.True(Form.Visible)
     End Sub
 
+    ''' <summary>
+    ''' Both "Required Master Password To Edit" and "... To Send".
+    ''' </summary>
     <Fact> Public Sub UncheckingThePasswordOptionNeedsTheRightPassword()
         If InChild() IsNot Nothing Then Exit Sub
         StartProtected()
-        Dim bStillChecked As Boolean
+        Dim bStillChecked, bSendStillChecked As Boolean
         Answer([On](Of frmOptions)(Sub(f) f.chkRequiredPWDToEdit.Checked = False),
                Password("wrong"), Press("btnCancel"),
                [On](Of frmOptions)(Sub(f)
                                        bStillChecked = f.chkRequiredPWDToEdit.Checked
+                                       f.chkRequiredPWDToSend.Checked = True
+                                       f.chkRequiredPWDToSend.Checked = False
+                                   End Sub),
+               Password("wrong"), Press("btnCancel"),
+               [On](Of frmOptions)(Sub(f)
+                                       bSendStillChecked = f.chkRequiredPWDToSend.Checked
                                        f.btnOK.PerformClick()
                                    End Sub))
         Click(Form.MenuItem10)
         Assert.True(bStillChecked)
         Assert.True(bRequiredPWDToEdit)
-        Assert.Contains("UNAUTHORIZED OPERATION: You're not authorized to uncheck this option!", Messages)
+        Assert.True(bSendStillChecked)
+        Assert.True(bRequiredPWDToSend)
+        Assert.Equal(2, Messages.Where(Function(m) m = "UNAUTHORIZED OPERATION: You're not authorized to uncheck this option!").Count)
     End Sub
 
     <Fact> Public Sub RegisterRefusesEveryIdAndTheCopyStaysUnregistered()
