@@ -133,6 +133,7 @@ ShowDlg:
         If Not chkRequiredPWDToEdit.Checked Then
             Dim fEnterPassword As New frmEnterPassword
             fEnterPassword.ShowDialog()
+            fEnterPassword.Dispose()
             If sEnteredPWD <> sMPWD Then
                 bRequiredPWDToEdit = True
                 chkRequiredPWDToEdit.Checked = True
