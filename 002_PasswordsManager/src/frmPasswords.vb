@@ -407,9 +407,9 @@ Public Class frmPasswords
                 ' next runs at load.
                 txtURL.BackColor = lblBackColor.BackColor
                 txtAccountName.BackColor = lblBackColor.BackColor
-                txtUserName.BackColor = lblBackColor.BackColor
-                txtPassword.BackColor = lblBackColor.BackColor
-                txtSpecial.BackColor = lblBackColor.BackColor
+                txtUserName.ForeColor = lblBackColor.BackColor
+                txtPassword.ForeColor = lblBackColor.BackColor
+                txtSpecial.ForeColor = lblBackColor.BackColor
                 txtNotes.BackColor = lblBackColor.BackColor
             End If
         End If 'DialogResult
@@ -428,9 +428,9 @@ Public Class frmPasswords
 
                 txtURL.ForeColor = lblForeColor.BackColor
                 txtAccountName.ForeColor = lblForeColor.BackColor
-                txtUserName.ForeColor = lblForeColor.BackColor
-                txtPassword.ForeColor = lblForeColor.BackColor
-                txtSpecial.ForeColor = lblForeColor.BackColor
+                txtUserName.BackColor = lblForeColor.BackColor
+                txtPassword.BackColor = lblForeColor.BackColor
+                txtSpecial.BackColor = lblForeColor.BackColor
                 txtNotes.ForeColor = lblForeColor.BackColor
             End If
         End If
