@@ -1192,8 +1192,8 @@ Public Class Form1
 
     ''' <summary>
     ''' Copies the backup's data file, category file and data folder over the live ones, then closes
-    ''' with bRestart set so a new process loads them. The category file is copied only if a live
-    ''' one already exists.
+    ''' with bRestart set so a new process loads them. The category file is copied only if the
+    ''' backup has one.
     ''' </summary>
     Private Sub mnuRestore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuRestore.Click
         FolderBrowserDialog1.Description = "Select Backup Folder"
@@ -1211,7 +1211,7 @@ Public Class Form1
                 File.Copy(sourcefilename, sDataFile, True)
 
                 sourcefilename = CStr(hshAppSettings("Main_BackupPath")) & "\" & Path.GetFileName(sCatFile)
-                If File.Exists(sCatFile) Then File.Copy(sourcefilename, sCatFile, True)
+                If File.Exists(sourcefilename) Then File.Copy(sourcefilename, sCatFile, True)
 
                 lStatus = lCopyFolder(CStr(hshAppSettings("Main_BackupPath")) & "\data", Application.StartupPath & "\data")
 
