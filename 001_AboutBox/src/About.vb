@@ -159,7 +159,7 @@ Public Class About
         rk = Registry.LocalMachine
         Try
             sk = rk.OpenSubKey(KeyName)
-            KeyVal = CStr(sk.GetValue(SubKeyRef, ChrW(0)))
+            KeyVal = CStr(sk.GetValue(SubKeyRef, ""))
 
         Catch ex As Exception
             Console.WriteLine("GetKeyValue - Error: " & ex.Message.ToString)
