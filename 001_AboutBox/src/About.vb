@@ -160,6 +160,7 @@ Public Class About
         Try
             sk = rk.OpenSubKey(KeyName)
             KeyVal = CStr(sk.GetValue(SubKeyRef, ""))
+            sk.Close()
 
         Catch ex As Exception
             Console.WriteLine("GetKeyValue - Error: " & ex.Message.ToString)
