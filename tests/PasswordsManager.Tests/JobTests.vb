@@ -84,7 +84,8 @@ Public Class JobTests
     End Sub
 
     ''' <summary>
-    ''' Also the saved category index, clamped to the list when it is past its end.
+    ''' Also the saved category index, clamped to the list when it is past its end, and kept by a
+    ''' save, also a delete while the first category has no accounts.
     ''' </summary>
     <Fact> Public Sub CategoryFiltersTheListUntilShowAllCategories()
         If InChild() IsNot Nothing Then Exit Sub
@@ -103,17 +104,6 @@ Public Class JobTests
         [Do](Sub() Form.chkShowAllCategories.Checked = True)
         Assert.False(Form.cboCategory.Enabled)
         Assert.Equal({"A", "B"}, Listed)
-    End Sub
-
-    ''' <summary>
-    ''' A save keeps the chosen category, also a delete while the first category has no accounts.
-    ''' </summary>
-    <Fact> Public Sub SavingKeepsTheCategoryFilter()
-        If InChild() IsNot Nothing Then Exit Sub
-        Install()
-        Start()
-        AddAccount("A", category:="Work")
-        AddAccount("B", category:="Home")
         AddAccount("C", category:="Home")
         [Do](Sub() Form.lstAccounts.SelectedItem = "A")
         Click(Form.btnDeleteAccount) ' Work has no accounts now
