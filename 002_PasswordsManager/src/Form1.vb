@@ -247,12 +247,12 @@ Public Class Form1
             GetRegInfo()
         End If
 
-        Dim s As String
-        Dim w As String
-        Dim t As String
-        Dim c1 As String
-        Dim c2 As String
-        Dim er As String
+        Dim sWindowsLeft As String
+        Dim sSendTab As String
+        Dim sWindowsTop As String
+        Dim sRequirePWDToEdit As String
+        Dim sRequirePWDToSend As String
+        Dim sSendEnter As String
 
         ' Contents appends the help file name directly to sAppPath, so the path needs a trailing
         ' separator.
@@ -293,24 +293,24 @@ Public Class Form1
         GetAccountsInfo()
 
         ' An option missing from the config leaves its flag at its current value.
-        c1 = hshAppSettings("Options_RequirePasswordToEdit")
-        If c1 <> Nothing Then
-            bRequiredPWDToEdit = Convert.ToBoolean(c1)
+        sRequirePWDToEdit = hshAppSettings("Options_RequirePasswordToEdit")
+        If sRequirePWDToEdit <> Nothing Then
+            bRequiredPWDToEdit = Convert.ToBoolean(sRequirePWDToEdit)
         End If
 
-        c2 = hshAppSettings("Options_RequirePasswordToSend")
-        If c2 <> "" Then
-            bRequiredPWDToSend = Convert.ToBoolean(c2)
+        sRequirePWDToSend = hshAppSettings("Options_RequirePasswordToSend")
+        If sRequirePWDToSend <> "" Then
+            bRequiredPWDToSend = Convert.ToBoolean(sRequirePWDToSend)
         End If
 
-        er = hshAppSettings("Options_SendEnter")
-        If er <> "" Then
-            bSendEnter = Convert.ToBoolean(er)
+        sSendEnter = hshAppSettings("Options_SendEnter")
+        If sSendEnter <> "" Then
+            bSendEnter = Convert.ToBoolean(sSendEnter)
         End If
 
-        w = hshAppSettings("Options_SendTab")
-        If w <> "" Then
-            bSendTab = Convert.ToBoolean(w)
+        sSendTab = hshAppSettings("Options_SendTab")
+        If sSendTab <> "" Then
+            bSendTab = Convert.ToBoolean(sSendTab)
         End If
 
         sFontName = hshAppSettings("Options_FontName")
@@ -330,17 +330,17 @@ Public Class Form1
 
         ' An empty position falls back to 0. Otherwise the value must fit Int16, that is -32768 to
         ' 32767.
-        t = hshAppSettings("Settings_WindowsTop")
-        s = hshAppSettings("Settings_WindowsLeft")
-        If t = "" Then
+        sWindowsTop = hshAppSettings("Settings_WindowsTop")
+        sWindowsLeft = hshAppSettings("Settings_WindowsLeft")
+        If sWindowsTop = "" Then
             Me.Top = 0
         Else
-            Me.Top = Convert.ToInt16(t)
+            Me.Top = Convert.ToInt16(sWindowsTop)
         End If
-        If s = "" Then
+        If sWindowsLeft = "" Then
             Me.Left = 0
         Else
-            Me.Left = Convert.ToInt16(s)
+            Me.Left = Convert.ToInt16(sWindowsLeft)
         End If
     End Sub
 
