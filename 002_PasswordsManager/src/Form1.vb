@@ -354,8 +354,8 @@ Public Class Form1
     'accountname~accounturl~username~password~special
     Private Sub GetAccountsInfo()
         Dim reader As StreamReader
-        Dim str As String
-        Dim categories() As String
+        Dim sLine As String
+        Dim fields() As String
 
         lstAccounts.Items.Clear()
 
@@ -363,39 +363,39 @@ Public Class Form1
         sMPWD = Decrypt(reader.ReadLine)
 
         Do While reader.Peek() <> -1
-            str = Decrypt(reader.ReadLine())
-            categories = ParseLine(str, "~")
-            For i As Integer = 0 To categories.Length - 1
-                categories(i) = categories(i).Replace(Chr(1), "~") ' as sField saved a "~" in a value
+            sLine = Decrypt(reader.ReadLine())
+            fields = ParseLine(sLine, "~")
+            For i As Integer = 0 To fields.Length - 1
+                fields(i) = fields(i).Replace(Chr(1), "~") ' as sField saved a "~" in a value
             Next
-            hshAccountURL(categories(0)) = categories(1)
-            hshAccountUserName(categories(0)) = categories(2)
-            hshAccountPasword(categories(0)) = categories(3)
-            hshAccountSpecial(categories(0)) = categories(4)
+            hshAccountURL(fields(0)) = fields(1)
+            hshAccountUserName(fields(0)) = fields(2)
+            hshAccountPasword(fields(0)) = fields(3)
+            hshAccountSpecial(fields(0)) = fields(4)
 
-            hshAccountAutoKeys(categories(0)) = categories(5)
+            hshAccountAutoKeys(fields(0)) = fields(5)
 
-            hshAccountAddr1(categories(0)) = categories(6)
-            hshAccountAddr2(categories(0)) = categories(7)
-            hshAccountCity(categories(0)) = categories(8)
-            hshAccountState(categories(0)) = categories(9)
-            hshAccountZipCode(categories(0)) = categories(10)
-            hshAccountWorkPhone(categories(0)) = categories(11)
-            hshAccountHomePhone(categories(0)) = categories(12)
-            hshAccountCellPhone(categories(0)) = categories(13)
-            hshAccountTypeIndex(categories(0)) = categories(14)
+            hshAccountAddr1(fields(0)) = fields(6)
+            hshAccountAddr2(fields(0)) = fields(7)
+            hshAccountCity(fields(0)) = fields(8)
+            hshAccountState(fields(0)) = fields(9)
+            hshAccountZipCode(fields(0)) = fields(10)
+            hshAccountWorkPhone(fields(0)) = fields(11)
+            hshAccountHomePhone(fields(0)) = fields(12)
+            hshAccountCellPhone(fields(0)) = fields(13)
+            hshAccountTypeIndex(fields(0)) = fields(14)
 
             ' The setting may hold a Boolean or the text "True", and VB late binding converts
             ' either one.
             If hshAppSettings("Settings_ShowAllCategories") Then
-                lstAccounts.Items.Add(categories(0))
-            ElseIf cboCategory.SelectedIndex.ToString = hshAccountTypeIndex.Item(categories(0)) Then
-                lstAccounts.Items.Add(categories(0))
+                lstAccounts.Items.Add(fields(0))
+            ElseIf cboCategory.SelectedIndex.ToString = hshAccountTypeIndex.Item(fields(0)) Then
+                lstAccounts.Items.Add(fields(0))
             End If
             ' lstAccounts_ALL always gets every name, whatever the filter. SaveAccountsInfo writes
             ' from this list, so accounts hidden by the category filter are still saved.
-            If Not lstAccounts_ALL.Items.Contains(categories(0)) Then
-                lstAccounts_ALL.Items.Add(categories(0))
+            If Not lstAccounts_ALL.Items.Contains(fields(0)) Then
+                lstAccounts_ALL.Items.Add(fields(0))
             End If
         Loop
         reader.Close()
