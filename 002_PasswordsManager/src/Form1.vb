@@ -1051,7 +1051,7 @@ Public Class Form1
             hshAppSettings("Main_BackupPath") = FolderBrowserDialog1.SelectedPath
 
             Dim lStatus As Long
-            Dim sourcepath, destpath As String
+            Dim destDirectory, destpath As String
             Dim fso As Object
             Try
                 destpath = CStr(hshAppSettings("Main_BackupPath")) & "\" & Path.GetFileName(sDataFile)
@@ -1062,8 +1062,8 @@ Public Class Form1
 
                 fso = CreateObject("Scripting.FileSystemObject")
 
-                sourcepath = CStr(hshAppSettings("Main_BackupPath")) & "\data\"
-                If Not fso.FolderExists(sourcepath) Then fso.CreateFolder(sourcepath)
+                destDirectory = CStr(hshAppSettings("Main_BackupPath")) & "\data\"
+                If Not fso.FolderExists(destDirectory) Then fso.CreateFolder(destDirectory)
                 fso = Nothing
 
                 lStatus = lCopyFolder(Application.StartupPath & "\Data", CStr(hshAppSettings("Main_BackupPath")) & "\data")
@@ -1123,8 +1123,8 @@ Public Class Form1
 
             Dim lStatus As Long
             Dim destpath As String
-            Dim currentName As String
-            Dim mySoftware As Object
+            Dim destDirectory As String
+            Dim fso As Object
             Try
                 destpath = CStr(hshAppSettings("Main_BackupPath")) & "\" & Path.GetFileName(sDataFile)
                 File.Copy(sDataFile, destpath, True)
@@ -1132,10 +1132,10 @@ Public Class Form1
                 destpath = CStr(hshAppSettings("Main_BackupPath")) & "\" & Path.GetFileName(sCatFile)
                 If File.Exists(sCatFile) Then File.Copy(sCatFile, destpath, True)
 
-                mySoftware = CreateObject("Scripting.FileSystemObject")
-                currentName = CStr(hshAppSettings("Main_BackupPath")) & "\data\"
-                If Not mySoftware.FolderExists(currentName) Then mySoftware.CreateFolder(currentName)
-                mySoftware = Nothing
+                fso = CreateObject("Scripting.FileSystemObject")
+                destDirectory = CStr(hshAppSettings("Main_BackupPath")) & "\data\"
+                If Not fso.FolderExists(destDirectory) Then fso.CreateFolder(destDirectory)
+                fso = Nothing
 
                 lStatus = lCopyFolder(Application.StartupPath & "\Data", CStr(hshAppSettings("Main_BackupPath")) & "\data")
 
