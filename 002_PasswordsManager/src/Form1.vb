@@ -109,7 +109,7 @@ Public Class Form1
             If bRestart Then
                 Dim sFileName As String = Process.GetCurrentProcess.MainModule.ModuleName
                 Dim sModuleFileName As String = Path.Combine(Application.StartupPath, sFileName)
-                Dim proc As Process = Process.Start(sModuleFileName)
+                Process.Start(sModuleFileName)
             End If
         Else
             e.Cancel = True
@@ -1165,7 +1165,6 @@ Public Class Form1
 
             Dim lStatus As Long
             Dim destDirectory As String
-            Dim myDir As IO.DirectoryInfo
             Dim destfilename As String
             Try
                 destfilename = CStr(hshAppSettings("Main_BackupPath")) & "\" & Path.GetFileName(sDataFile)
@@ -1175,7 +1174,7 @@ Public Class Form1
                 If File.Exists(sCatFile) Then File.Copy(sCatFile, destfilename, True)
 
                 destDirectory = CStr(hshAppSettings("Main_BackupPath")) & "\data\"
-                myDir = Directory.CreateDirectory(destDirectory)
+                Directory.CreateDirectory(destDirectory)
 
                 lStatus = lCopyFolder(Application.StartupPath & "\data", CStr(hshAppSettings("Main_BackupPath")) & "\data")
 
@@ -1234,10 +1233,9 @@ Public Class Form1
     ''' </summary>
     Private Sub MenuItem32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem32.Click
         If MessageBox.Show("Are you sure you want to restore the default configuration?" & vbNewLine & "All your custom settings will be lost!", "WARNING", MessageBoxButtons.YesNo, MessageBoxIcon.Error) = DialogResult.Yes Then
-            Dim str As String = sConfigFile
-            If File.Exists(str) Then
+            If File.Exists(sConfigFile) Then
                 Try
-                    File.Delete(str)
+                    File.Delete(sConfigFile)
                     ' The defaults are written in its place at once, with FirstRun "No", so the next
                     ' start finds the file it needs and keeps the evaluation record. End stops the
                     ' process then, so Form1_Closing and its SaveConfig never run; the tray icon
@@ -1248,7 +1246,7 @@ Public Class Form1
                     MessageBox.Show("Default Configuration Is Restored." & vbNewLine & "Please restart " & sProgramName, "DEFAULT CONFIGURATION", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     End
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message, "Error Deleting """ & str & """", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    MessageBox.Show(ex.Message, "Error Deleting """ & sConfigFile & """", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             End If
         End If

@@ -312,11 +312,8 @@ Public Class frmPasswords
 
         Dim objStreamWriter As StreamWriter
 
-        Dim str1 As String
-        str1 = sAccountName
-
         Dim sDataFile As String
-        sDataFile = Application.StartupPath & "\data" & "\" & sValidateFileName(str1) & ".txt"
+        sDataFile = Application.StartupPath & "\data" & "\" & sValidateFileName(sAccountName) & ".txt"
 
         Dim i As Integer
         Dim sAutoFile As String
@@ -338,7 +335,7 @@ Public Class frmPasswords
 
             objStreamWriter.Close()
 
-            sAutoFile = Application.StartupPath & "\data" & "\" & sValidateFileName(str1) & ".bat"
+            sAutoFile = Application.StartupPath & "\data" & "\" & sValidateFileName(sAccountName) & ".bat"
             objStreamWriter = File.CreateText(sAutoFile)
             objStreamWriter.WriteLine(txtAutoKeys.Text)
             objStreamWriter.Close()
