@@ -21,7 +21,7 @@ Public Class frmPasswords
     ''' renamed account does not keep its old key in those tables.
     ''' </summary>
     Dim sOldAccount As String
-    Dim sFontName2, sDataFile As String
+    Dim sFontName2 As String
     Dim fFontSize2 As Single
     Dim bFontBold2, bFontItalic2 As Boolean
 
@@ -79,15 +79,15 @@ Public Class frmPasswords
             txtHomePhone.Text = CType(hshAccountHomePhone(txtAccountName.Text), String)
             txtCellPhone.Text = CType(hshAccountCellPhone(txtAccountName.Text), String)
 
-            Dim sDataFile As String
+            Dim sNotesFile As String
             ' Notes file is <startup>\data\<name>.txt, with the name passed through
             ' sValidateFileName. btnOK_Click builds the same path, so the two must stay in step.
-            sDataFile = Application.StartupPath & "\data" & "\" & sValidateFileName(sAccountName) & ".txt"
+            sNotesFile = Application.StartupPath & "\data" & "\" & sValidateFileName(sAccountName) & ".txt"
 
-            If System.IO.File.Exists(sDataFile) Then
+            If System.IO.File.Exists(sNotesFile) Then
                 Try
                     Dim objStreamReader As StreamReader
-                    objStreamReader = File.OpenText(sDataFile)
+                    objStreamReader = File.OpenText(sNotesFile)
 
                     Dim contents As String
                     contents = objStreamReader.ReadToEnd()
@@ -134,14 +134,14 @@ Public Class frmPasswords
 
 
         If Not bAddAccount Then
-            Dim sDataFile1 As String
-            sDataFile1 = Application.StartupPath & "\data" & "\" & sValidateFileName(sAccountName) & ".bat"
+            Dim sAutoFile As String
+            sAutoFile = Application.StartupPath & "\data" & "\" & sValidateFileName(sAccountName) & ".bat"
 
             ' Auto keys are stored as plain text in <name>.bat. ReadToEnd takes the whole file, so
             ' the loop body runs once.
-            If System.IO.File.Exists(sDataFile1) Then
+            If System.IO.File.Exists(sAutoFile) Then
                 Dim objStreamReader2 As StreamReader
-                objStreamReader2 = File.OpenText(sDataFile1)
+                objStreamReader2 = File.OpenText(sAutoFile)
 
                 While objStreamReader2.Peek() >= 0
                     txtAutoKeys.Text = CType(objStreamReader2.ReadToEnd(), String)
@@ -312,8 +312,8 @@ Public Class frmPasswords
 
         Dim objStreamWriter As StreamWriter
 
-        Dim sDataFile As String
-        sDataFile = Application.StartupPath & "\data" & "\" & sValidateFileName(sAccountName) & ".txt"
+        Dim sNotesFile As String
+        sNotesFile = Application.StartupPath & "\data" & "\" & sValidateFileName(sAccountName) & ".txt"
 
         Dim i As Integer
         Dim sAutoFile As String
@@ -321,7 +321,7 @@ Public Class frmPasswords
         Try
 
             ' CreateText replaces any existing file. Only the notes are encrypted.
-            objStreamWriter = File.CreateText(sDataFile)
+            objStreamWriter = File.CreateText(sNotesFile)
             objStreamWriter.WriteLine(Encrypt(txtNotes.Text))
             objStreamWriter.Close()
 
