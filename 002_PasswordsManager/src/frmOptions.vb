@@ -64,7 +64,7 @@ ShowDlg:
         If ColorDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             ' Colours are compared as whole ARGB values, so the same RGB with a different alpha
             ' counts as a different colour.
-            If Convert.ToString(lblBackColor.BackColor.ToArgb) = Convert.ToString(ColorDialog1.Color.ToArgb) Then
+            If lblBackColor.BackColor.ToArgb = ColorDialog1.Color.ToArgb Then
                 MessageBox.Show("Backcolor cannot be the same with forecolor!", "ERROR", MessageBoxButtons.OK)
                 Exit Sub
             Else
@@ -76,7 +76,7 @@ ShowDlg:
     Private Sub lblBackColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblBackColor.Click
         ColorDialog1.Color = lblBackColor.BackColor
         If ColorDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-            If Convert.ToString(ColorDialog1.Color.ToArgb) = Convert.ToString(lblForeColor.BackColor.ToArgb) Then
+            If ColorDialog1.Color.ToArgb = lblForeColor.BackColor.ToArgb Then
                 MessageBox.Show("Backcolor cannot be the same with forecolor!", "ERROR", MessageBoxButtons.OK)
                 Exit Sub
             Else

@@ -112,7 +112,7 @@ Public Class frmPasswords
             objStreamReader1 = File.OpenText(sCatFile)
 
             While objStreamReader1.Peek() >= 0
-                cboCategory.Items.Add(CType(objStreamReader1.ReadLine(), String))
+                cboCategory.Items.Add(objStreamReader1.ReadLine())
             End While
 
             If cboCategory.Items.Count > 0 Then cboCategory.SelectedIndex = 0
@@ -144,7 +144,7 @@ Public Class frmPasswords
                 objStreamReader2 = File.OpenText(sAutoFile)
 
                 While objStreamReader2.Peek() >= 0
-                    txtAutoKeys.Text = CType(objStreamReader2.ReadToEnd(), String)
+                    txtAutoKeys.Text = objStreamReader2.ReadToEnd()
                 End While
                 objStreamReader2.Close()
                 objStreamReader2 = Nothing
@@ -165,13 +165,13 @@ Public Class frmPasswords
         If sTempTop = "" Then
             Me.Top = 0
         Else
-            Me.Top = CType(Convert.ToInt16(sTempTop), Integer)
+            Me.Top = Convert.ToInt16(sTempTop)
         End If
 
         If sTempLeft = "" Then
             Me.Left = 0
         Else
-            Me.Left = CType(Convert.ToInt16(sTempLeft), Integer)
+            Me.Left = Convert.ToInt16(sTempLeft)
         End If
 
     End Sub
@@ -394,7 +394,7 @@ Public Class frmPasswords
 
             ' Colours are compared by ARGB value. Equal fore and back colours would make the text
             ' invisible, so they are refused.
-            If Convert.ToString(ColorDialog1.Color.ToArgb()) = Convert.ToString(lblForeColor.BackColor.ToArgb()) Then
+            If ColorDialog1.Color.ToArgb() = lblForeColor.BackColor.ToArgb() Then
                 MessageBox.Show("Backcolor cannot be the same with forecolor!", "ERROR", MessageBoxButtons.OK)
             Else
                 lblBackColor.BackColor = ColorDialog1.Color
@@ -417,7 +417,7 @@ Public Class frmPasswords
 
         If ColorDialog1.ShowDialog() = DialogResult.OK Then
 
-            If Convert.ToString(lblBackColor.BackColor.ToArgb()) = Convert.ToString(ColorDialog1.Color.ToArgb()) Then
+            If lblBackColor.BackColor.ToArgb() = ColorDialog1.Color.ToArgb() Then
                 MessageBox.Show("Backcolor cannot be the same with forecolor!", "ERROR", MessageBoxButtons.OK)
             Else
                 lblForeColor.BackColor = ColorDialog1.Color
