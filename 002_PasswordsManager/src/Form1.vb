@@ -779,7 +779,7 @@ Public Class Form1
             MessageBox.Show("Cannot delete the only account.", "WARNING", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
-        sMessage = "Are you sure you want to delete " & Chr(34) & lstAccounts.Items(lstAccounts.SelectedIndex) & Chr(34) & "?"
+        sMessage = "Are you sure you want to delete " & ControlChars.Quote & lstAccounts.Items(lstAccounts.SelectedIndex) & ControlChars.Quote & "?"
         If MessageBox.Show(sMessage, "DELETE ACCOUNT", MessageBoxButtons.YesNo) = DialogResult.Yes Then
             sDeleteItem = CStr(lstAccounts.Items(lstAccounts.SelectedIndex))
             lstAccounts.Items.Remove(sDeleteItem)
