@@ -154,12 +154,12 @@ Public Class About
     ''' is written to the console and KeyVal keeps the caller's value.
     ''' </summary>
     Private Function GetHKLMValue(ByVal KeyName As String, _
-    ByVal SubKeyRef As String, ByRef KeyVal As String) As Boolean
+    ByVal ValueName As String, ByRef KeyVal As String) As Boolean
         Dim rk, sk As RegistryKey
         rk = Registry.LocalMachine
         Try
             sk = rk.OpenSubKey(KeyName)
-            KeyVal = CStr(sk.GetValue(SubKeyRef, ""))
+            KeyVal = CStr(sk.GetValue(ValueName, ""))
             sk.Close()
 
         Catch ex As Exception
