@@ -1,7 +1,7 @@
 ''' <summary>
-''' Jobs 3 (the password asked to edit), 8 (set master password), 10 (tray click), 9 (unchecking
-''' the password option) and 17 (register): the dialogs frmEnterPassword, frmMasterPassword and
-''' Register, reached through the program's menus and buttons.
+''' The password asked to edit, set master password, the tray click, unchecking the password
+''' option and register: the dialogs frmEnterPassword, frmMasterPassword and Register, reached
+''' through the program's menus and buttons.
 ''' </summary>
 Public Class DialogTests
     Private Const AccountDialog As String = "Account & AddressBook Info"

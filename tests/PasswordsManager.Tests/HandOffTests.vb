@@ -2,8 +2,8 @@ Imports System.Reflection
 Imports Microsoft.Win32
 
 ''' <summary>
-''' Jobs 5 (access an account, Quick Access), 6 (hotkeys), 15 (help contents) and A2 (System
-''' Info): the program handing work to the X display and to the stand-ins in stubs/.
+''' Access an account, Quick Access, the hotkeys, help contents and System Info: the program
+''' handing work to the X display and to the stand-ins in stubs/.
 ''' </summary>
 Public Class HandOffTests
     Private Shared pad As Form

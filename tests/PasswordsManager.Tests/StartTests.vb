@@ -1,5 +1,5 @@
 ''' <summary>
-''' Job 1, the start: install and trial gate, then the main window. Plus the rules it rests on.
+''' The start: install and trial gate, then the main window. Plus the rules it rests on.
 ''' </summary>
 Public Class StartTests
     Private Const Program As String = "Passwords + Address Book Manager"

@@ -1,8 +1,8 @@
 ''' <summary>
-''' One test for each remaining job, through Form1's menus and buttons and the dialogs they open,
-''' then the rules those jobs rest on.
+''' What the main window does, through Form1's menus and buttons and the dialogs they open, then
+''' the rules it rests on.
 ''' </summary>
-Public Class JobTests
+Public Class MainWindowTests
     Private Const Program As String = "Passwords + Address Book Manager"
 
     Private Shared Function SavedNames() As String()
