@@ -662,13 +662,13 @@ Public Class Form1
         bAddAccount = False
         If sMPWD Is Nothing Or sMPWD = "" Then
             MessageBox.Show("Master password is not set!", "WARNING", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-            EditAccounts2()
+            EditSelectedAccount()
         ElseIf bRequiredPWDToEdit Then
             Dim frm As New frmEnterPassword
             frm.ShowDialog()
-            If Not bCancelflag Then EditAccounts2()
+            If Not bCancelflag Then EditSelectedAccount()
         Else
-            EditAccounts2()
+            EditSelectedAccount()
         End If
     End Sub
 
@@ -678,7 +678,7 @@ Public Class Form1
     ''' sAccountName, as the dialog leaves it, is added back. The sorted list then places it, and
     ''' the file is saved.
     ''' </summary>
-    Private Sub EditAccounts2()
+    Private Sub EditSelectedAccount()
         If lstAccounts.SelectedIndex = -1 Then
             MessageBox.Show("Please select an account to edit.", "EDIT ACCOUNT", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
