@@ -125,42 +125,31 @@ ShowDlg:
         End If
     End Sub
 
-    ''' <summary>
-    ''' Only unchecking asks for the master password. On a mismatch the box is checked again, which
-    ''' runs this handler once more with Checked True and sets the flag back to True.
-    ''' </summary>
     Private Sub chkRequiredPWDToEdit_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkRequiredPWDToEdit.CheckedChanged
-        If Not chkRequiredPWDToEdit.Checked Then
-            Dim fEnterPassword As New frmEnterPassword
-            fEnterPassword.ShowDialog()
-            fEnterPassword.Dispose()
-            If sEnteredPWD <> sMPWD Then
-                bRequiredPWDToEdit = True
-                chkRequiredPWDToEdit.Checked = True
-                MessageBox.Show("You're not authorized to uncheck this option!", "UNAUTHORIZED OPERATION")
-                Exit Sub
-            End If
-        End If
-        bRequiredPWDToEdit = chkRequiredPWDToEdit.Checked
+        bRequiredPWDToEdit = bCheckedAfterPassword(chkRequiredPWDToEdit)
+    End Sub
+
+    Private Sub chkRequiredPWDToSend_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkRequiredPWDToSend.CheckedChanged
+        bRequiredPWDToSend = bCheckedAfterPassword(chkRequiredPWDToSend)
     End Sub
 
     ''' <summary>
-    ''' As for the edit option: only unchecking asks for the master password.
+    ''' The state a password option takes. Only unchecking asks for the master password. On a
+    ''' mismatch the box is checked again, which runs its handler once more with Checked True, so
+    ''' the option stays on.
     ''' </summary>
-    Private Sub chkRequiredPWDToSend_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkRequiredPWDToSend.CheckedChanged
-        If Not chkRequiredPWDToSend.Checked Then
+    Private Function bCheckedAfterPassword(ByVal chk As CheckBox) As Boolean
+        If Not chk.Checked Then
             Dim fEnterPassword As New frmEnterPassword
             fEnterPassword.ShowDialog()
             fEnterPassword.Dispose()
             If sEnteredPWD <> sMPWD Then
-                bRequiredPWDToSend = True
-                chkRequiredPWDToSend.Checked = True
+                chk.Checked = True
                 MessageBox.Show("You're not authorized to uncheck this option!", "UNAUTHORIZED OPERATION")
-                Exit Sub
             End If
         End If
-        bRequiredPWDToSend = chkRequiredPWDToSend.Checked
-    End Sub
+        Return chk.Checked
+    End Function
 
     Private Sub chkSendEnter_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkSendEnter.CheckedChanged
         bSendEnter = chkSendEnter.Checked
